@@ -13,7 +13,7 @@ Friend Class CustomHolidays
     ''' </summary>
     Friend WeekNr As New Dictionary(Of String, Integer) From {{"1st", 1}, {"2nd", 2}, {"3rd", 3}, {"4th", 4}, {"Last", 5}}
     Friend MonthNr As New Dictionary(Of String, Integer) From {{"Jan", 1}, {"Feb", 2}, {"Mar", 3}, {"Apr", 4}, {"May", 5}, {"Jun", 6}, {"Jul", 7}, {"Aug", 8}, {"Sep", 9}, {"Oct", 10}, {"Nov", 11}, {"Dec", 12}}
-    Friend Property HolidayList As Dictionary(Of DateTime, CustomHoliday)
+    Friend Property HolidayList As Dictionary(Of DateTime, CustomHolidayData)
 
     Friend Function GetCustomHolidays(_year As Integer, ByRef _list As Dictionary(Of DateTime, CustomHolidayData), Optional ByRef _err As String = "") As Boolean
         Try
@@ -45,7 +45,7 @@ Friend Class CustomHolidays
                         Else
                             Continue For ' Skip this line
                         End If
-                    Case modCustomHolidays.DateTypes.Floating
+                    Case CustomHolidays.DateTypes.Floating
                         newdate = GetNthDayOfNthWeek(DateSerial(_year, newitem.FloatingMonth, 1), newitem.FloatingDay, newitem.FloatingWeek)
                     Case Else
                         Continue For
@@ -82,7 +82,7 @@ Friend Class CustomHolidays
         Return ""
     End Function
 
-    Private Function AdjustForWeekend(_date As DateTime, Optional ForceFriday As Boolean = False, Optional ForceMonday As Boolean = False) As DateTime
+    Friend Shared Function AdjustForWeekend(_date As DateTime, Optional ForceFriday As Boolean = False, Optional ForceMonday As Boolean = False) As DateTime
         Dim result As DateTime = _date
 
         If _date.DayOfWeek = DayOfWeek.Saturday Then
@@ -109,7 +109,7 @@ Friend Class CustomHolidays
     ''' minus the shifted weekday land on the first match. Example: a month starting Wednesday,
     ''' asking for Monday (2) gives Wednesday+5.
     ''' </summary>
-    Private Function GetNthDayOfNthWeek(dt As DateTime, DayofWeek As Integer, WhichWeek As Integer) As DateTime
+    Friend Shared Function GetNthDayOfNthWeek(dt As DateTime, DayofWeek As Integer, WhichWeek As Integer) As DateTime
         ' Returns the date of the whichweek'th weekday of the month of dt
 
         Dim monthstart As DateTime = DateSerial(dt.Year, dt.Month, 1)

@@ -470,7 +470,7 @@ Public Class ProgramSettings
             _table.Rows.Add(_settings_row)
 
             _settings_row = _table.NewRow
-            _settings_row("ParameterName") = "FederalHolidaysBackColor"
+            _settings_row("ParameterName") = "FederalHolidayBackColor"
             _settings_row("ParameterValue") = System.Drawing.Color.White.Name
             _table.Rows.Add(_settings_row)
 
@@ -480,7 +480,7 @@ Public Class ProgramSettings
             _table.Rows.Add(_settings_row)
 
             _settings_row = _table.NewRow
-            _settings_row("ParameterName") = "FederalHolidaysTextColor"
+            _settings_row("ParameterName") = "FederalHolidayTextColor"
             _settings_row("ParameterValue") = System.Drawing.Color.Black.Name
             _table.Rows.Add(_settings_row)
 

@@ -1,0 +1,47 @@
+Public Class MainWindowTests
+
+    <Fact>
+    Public Sub LayoutFollowsTheArrangementAndKeepsClearOfTheToolstrip()
+        Using _main As frmUTCclock = StartMainWindow()
+            _main.Settings.ClockArrangement = Arrangement.Horizontal
+            Dim _wide As Integer = _main.pnlClock.Width
+            Assert.Equal(_main.pnlPrimaryClock_Large.Top, _main.pnlSecondaryClock_Small.Top)
+
+            _main.Settings.ClockArrangement = Arrangement.Vertical
+            Assert.True(_main.pnlClock.Width < _wide)
+            Assert.True(_main.pnlSecondaryClock_Small.Top > _main.pnlPrimaryClock_Large.Bottom)
+
+            ' The panel sits below the toolstrip and the window holds both, until it is hidden.
+            Assert.Equal(_main.tsMain.Height, _main.pnlClock.Top)
+            Assert.Equal(_main.pnlClock.Bottom, _main.ClientSize.Height)
+            _main.mnuShowToolStrip.PerformClick()
+            Assert.False(_main.tsMain.Visible)
+            Assert.Equal(0, _main.pnlClock.Top)
+            Assert.Equal(_main.pnlClock.Height, _main.ClientSize.Height)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClocksShowTheTimeInTheirDisplayType()
+        Using _main As frmUTCclock = StartMainWindow()
+            Dim _utc As New DateTime(2026, 12, 15, 14, 5, 9, DateTimeKind.Utc)
+
+            _main.ShowTime(_utc)
+            Assert.Equal("1405", _main.txtPrimaryHHMM.Text)
+            Assert.Equal("09", _main.txtPrimarySS.Text)
+            Assert.Equal("UTC", _main.lblPrimaryAbbr.Text)
+            Assert.Equal("Tue 15 Dec 2026", _main.lblPrimaryDate.Text)
+
+            _main.Settings.UTCDisplayType = ClockFormat.Standard12H
+            _main.ShowTime(_utc)
+            Assert.Equal("2:05 PM", _main.txtPrimaryHHMM.Text)
+
+            ' With local time first, UTC moves to the secondary clock, here the small one.
+            _main.Settings.PrimaryClockTimeZone = TimeZoneType.Local
+            _main.ShowTime(_utc)
+            Assert.Equal("UTC", _main.lblSecondaryName.Text)
+            Assert.Equal("Tue 15 Dec 2:05:09 PM", _main.lblSecondaryDateTime.Text)
+        End Using
+    End Sub
+
+End Class
