@@ -44,6 +44,10 @@ Partial Class frmUTCclock
         Me.lblSecondaryDateTime = New System.Windows.Forms.Label()
         Me.pnlTimer = New System.Windows.Forms.Panel()
         Me.pnltimerControls = New System.Windows.Forms.Panel()
+        Me.btnTimerStart = New System.Windows.Forms.Button()
+        Me.btnTimerReset = New System.Windows.Forms.Button()
+        Me.lblTimer = New System.Windows.Forms.Label()
+        Me.tmrCountdown = New System.Windows.Forms.Timer(Me.components)
         Me.pnlHoliday = New System.Windows.Forms.Panel()
         Me.lblHoliday = New System.Windows.Forms.Label()
         Me.cmsMain.SuspendLayout()
@@ -53,6 +57,7 @@ Partial Class frmUTCclock
         Me.pnlSecondaryClock_Large.SuspendLayout()
         Me.pnlSecondaryClock_Small.SuspendLayout()
         Me.pnlTimer.SuspendLayout()
+        Me.pnltimerControls.SuspendLayout()
         Me.pnlHoliday.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -246,15 +251,44 @@ Partial Class frmUTCclock
         'pnlTimer
         '
         Me.pnlTimer.Controls.Add(Me.pnltimerControls)
+        Me.pnlTimer.Controls.Add(Me.lblTimer)
         Me.pnlTimer.Location = New System.Drawing.Point(4, 80)
         Me.pnlTimer.Name = "pnlTimer"
         Me.pnlTimer.Size = New System.Drawing.Size(200, 56)
         '
         'pnltimerControls
         '
+        Me.pnltimerControls.Controls.Add(Me.btnTimerStart)
+        Me.pnltimerControls.Controls.Add(Me.btnTimerReset)
         Me.pnltimerControls.Location = New System.Drawing.Point(18, 2)
         Me.pnltimerControls.Name = "pnltimerControls"
         Me.pnltimerControls.Size = New System.Drawing.Size(164, 26)
+        '
+        'btnTimerStart
+        '
+        Me.btnTimerStart.Location = New System.Drawing.Point(0, 0)
+        Me.btnTimerStart.Name = "btnTimerStart"
+        Me.btnTimerStart.Size = New System.Drawing.Size(80, 24)
+        Me.btnTimerStart.Text = "Start"
+        '
+        'btnTimerReset
+        '
+        Me.btnTimerReset.Location = New System.Drawing.Point(84, 0)
+        Me.btnTimerReset.Name = "btnTimerReset"
+        Me.btnTimerReset.Size = New System.Drawing.Size(80, 24)
+        Me.btnTimerReset.Text = "Reset"
+        '
+        'lblTimer
+        '
+        Me.lblTimer.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.lblTimer.Font = New System.Drawing.Font("Arial", 14.0!, System.Drawing.FontStyle.Bold)
+        Me.lblTimer.Name = "lblTimer"
+        Me.lblTimer.Size = New System.Drawing.Size(200, 26)
+        Me.lblTimer.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'tmrCountdown
+        '
+        Me.tmrCountdown.Interval = 1000
         '
         'pnlHoliday
         '
@@ -291,6 +325,7 @@ Partial Class frmUTCclock
         Me.pnlSecondaryClock_Large.PerformLayout()
         Me.pnlSecondaryClock_Small.ResumeLayout(False)
         Me.pnlTimer.ResumeLayout(False)
+        Me.pnltimerControls.ResumeLayout(False)
         Me.pnlHoliday.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -320,6 +355,10 @@ Partial Class frmUTCclock
     Friend WithEvents lblSecondaryDateTime As System.Windows.Forms.Label
     Friend WithEvents pnlTimer As System.Windows.Forms.Panel
     Friend WithEvents pnltimerControls As System.Windows.Forms.Panel
+    Friend WithEvents btnTimerStart As System.Windows.Forms.Button
+    Friend WithEvents btnTimerReset As System.Windows.Forms.Button
+    Friend WithEvents lblTimer As System.Windows.Forms.Label
+    Friend WithEvents tmrCountdown As System.Windows.Forms.Timer
     Friend WithEvents pnlHoliday As System.Windows.Forms.Panel
     Friend WithEvents lblHoliday As System.Windows.Forms.Label
 End Class

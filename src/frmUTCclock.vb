@@ -5,10 +5,12 @@
 Public Class frmUTCclock
 
     Friend WithEvents Settings As ProgramSettings
+    Private TimeLeft As TimeSpan
 
     Private Sub frmUTCclock_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The first start writes the default settings file.
         Settings = New ProgramSettings(SettingsFile)
+        ResetTimer()
         FormatMain()
         ShowTime(Date.UtcNow)
         tmrClock.Start()
@@ -68,6 +70,55 @@ Public Class frmUTCclock
         _date.Text = _time.ToString("ddd dd MMM yyyy", culture)
         _name.Text = _zone.ToString
         _dateTime.Text = _time.ToString(If(_military, "ddd dd MMM HH:mm:ss", "ddd dd MMM h:mm:ss tt"), culture)
+    End Sub
+
+    Private Sub btnTimerStart_Click(sender As Object, e As EventArgs) Handles btnTimerStart.Click
+        tmrCountdown.Enabled = Not tmrCountdown.Enabled
+        btnTimerStart.Text = If(tmrCountdown.Enabled, "Stop", "Start")
+    End Sub
+
+    Private Sub btnTimerReset_Click(sender As Object, e As EventArgs) Handles btnTimerReset.Click
+        ResetTimer()
+    End Sub
+
+    ''' <summary>
+    ''' Stops the countdown and sets it back to TimerLength.
+    ''' </summary>
+    Private Sub ResetTimer()
+        tmrCountdown.Stop()
+        btnTimerStart.Text = "Start"
+        TimeLeft = Settings.TimerLength
+        ShowTimeLeft()
+    End Sub
+
+    Private Sub tmrCountdown_Tick(sender As Object, e As EventArgs) Handles tmrCountdown.Tick
+        CountDown(TimeSpan.FromSeconds(1))
+    End Sub
+
+    ''' <summary>
+    ''' Takes _elapsed off the time left. At zero the countdown stops and shows TimerMessage,
+    ''' with a beep when AudibleAlarm is on.
+    ''' </summary>
+    Friend Sub CountDown(ByVal _elapsed As TimeSpan)
+        TimeLeft -= _elapsed
+        If TimeLeft > TimeSpan.Zero Then
+            ShowTimeLeft()
+        Else
+            TimeLeft = TimeSpan.Zero
+            tmrCountdown.Stop()
+            btnTimerStart.Text = "Start"
+            ShowTimeLeft()
+            lblTimer.Text = Settings.TimerMessage
+            If Settings.AudibleAlarm Then Beep()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The time left, in the warning colour once it is at or under TimerWarnTime.
+    ''' </summary>
+    Private Sub ShowTimeLeft()
+        lblTimer.Text = TimeLeft.ToString("c")
+        lblTimer.ForeColor = If(TimeLeft <= Settings.TimerWarnTime, Color.Red, SystemColors.ControlText)
     End Sub
 
 End Class

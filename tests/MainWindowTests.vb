@@ -44,4 +44,32 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CountdownWarnsThenEndsWithTheTimerMessage()
+        Using _main As frmUTCclock = StartMainWindow()
+            _main.Settings.TimerEnabled = True
+            _main.Settings.TimerLength = TimeSpan.FromSeconds(5)
+            _main.Settings.TimerWarnTime = TimeSpan.FromSeconds(2)
+            _main.Settings.TimerMessage = "TIME UP"
+            ' The new length counts from the next reset.
+            Assert.Equal("00:10:00", _main.lblTimer.Text)
+            _main.btnTimerReset.PerformClick()
+            Assert.Equal("00:00:05", _main.lblTimer.Text)
+
+            _main.btnTimerStart.PerformClick()
+            Assert.True(_main.tmrCountdown.Enabled)
+            _main.CountDown(TimeSpan.FromSeconds(2))
+            Assert.Equal("00:00:03", _main.lblTimer.Text)
+            Dim _normal As Color = _main.lblTimer.ForeColor
+
+            _main.CountDown(TimeSpan.FromSeconds(1))
+            Assert.Equal("00:00:02", _main.lblTimer.Text)
+            Assert.NotEqual(_normal, _main.lblTimer.ForeColor)
+
+            _main.CountDown(TimeSpan.FromSeconds(2))
+            Assert.Equal("TIME UP", _main.lblTimer.Text)
+            Assert.False(_main.tmrCountdown.Enabled)
+        End Using
+    End Sub
+
 End Class
