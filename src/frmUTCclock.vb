@@ -7,11 +7,25 @@ Public Class frmUTCclock
     Friend WithEvents Settings As ProgramSettings
     Private TimeLeft As TimeSpan
 
+    Private IsHoliday As Boolean
+    Private HolidayName As String = ""
+    ''' <summary>
+    ''' The local date that IsHoliday and HolidayName were found for.
+    ''' </summary>
+    Private HolidayDate As DateTime
+    Private ReadOnly MyCustomHolidays As New CustomHolidays
+    ''' <summary>
+    ''' The custom holiday on the banner, whose own colours it takes; unused when ShowsCustomHoliday is False.
+    ''' </summary>
+    Private CustomHoliday As CustomHolidayData
+    Private ShowsCustomHoliday As Boolean
+    Private CustomHolidayErrorShown As Boolean
+
     Private Sub frmUTCclock_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The first start writes the default settings file.
         Settings = New ProgramSettings(SettingsFile)
         ResetTimer()
-        FormatMain()
+        CheckHoliday(Now.Date)
         ShowTime(Date.UtcNow)
         tmrClock.Start()
     End Sub
@@ -21,10 +35,37 @@ Public Class frmUTCclock
     ''' </summary>
     Friend Sub FormatMain()
         TopMost = Settings.AlwaysOnTop
-        FormatDisplay(Settings, False, False, "", mnuShowToolStrip.Checked, pnlClock)
+        FormatDisplay(Settings, False, IsHoliday, HolidayName, mnuShowToolStrip.Checked, pnlClock)
+        If ShowsCustomHoliday Then
+            pnlHoliday.BackColor = CustomHoliday.BackColor
+            lblHoliday.BackColor = CustomHoliday.BackColor
+            lblHoliday.ForeColor = CustomHoliday.TextColor
+        End If
     End Sub
 
     Private Sub Settings_SettingsChanged(sender As Object, ByRef e As EventArgs) Handles Settings.SettingsChanged
+        CheckHoliday(Now.Date)
+    End Sub
+
+    ''' <summary>
+    ''' Finds out whether _today is a federal holiday or else a custom one, loading the custom list
+    ''' for its year, then lays the window out again.
+    ''' </summary>
+    Friend Sub CheckHoliday(ByVal _today As DateTime)
+        HolidayDate = _today
+        IsHoliday = Settings.FederalHolidaysEnabled AndAlso IsFederalHoliday(_today, HolidayName)
+        ShowsCustomHoliday = False
+        If Not IsHoliday AndAlso Settings.CustomHolidaysEnabled Then
+            Dim _err As String = ""
+            ' A failed load leaves the list empty, so no custom holiday is found.
+            If Not MyCustomHolidays.GetCustomHolidays(_today.Year, CustomHolidayList, _err) AndAlso Not CustomHolidayErrorShown Then
+                CustomHolidayErrorShown = True
+                MsgBox("Error loading custom holidays." & vbNewLine & vbNewLine & _err, MsgBoxStyle.Exclamation, "ERROR LOADING CUSTOM HOLIDAYS!")
+            End If
+            ShowsCustomHoliday = MyCustomHolidays.IsCustomHoliday(_today, CustomHoliday)
+            IsHoliday = ShowsCustomHoliday
+            HolidayName = CustomHoliday.Name
+        End If
         FormatMain()
     End Sub
 
@@ -45,6 +86,7 @@ Public Class frmUTCclock
 
     Private Sub tmrClock_Tick(sender As Object, e As EventArgs) Handles tmrClock.Tick
         ShowTime(Date.UtcNow)
+        If Now.Date <> HolidayDate Then CheckHoliday(Now.Date)
     End Sub
 
     ''' <summary>

@@ -72,4 +72,29 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BannerShowsTheDaysHolidayInItsColours()
+        Using _main As frmUTCclock = StartMainWindow()
+            File.WriteAllText(MyDataPath & "CustomHolidays.txt", "0|2026-12-24|Sun|1st|Jan|Christmas Eve|DarkGreen|White")
+            _main.Settings.HolidaysEnabled = True
+            _main.Settings.FederalHolidaysEnabled = True
+            _main.Settings.FederalHolidayBackColor = Color.Gold
+            _main.Settings.CustomHolidaysEnabled = True
+
+            _main.CheckHoliday(#7/3/2026#)
+            Assert.True(_main.pnlHoliday.Visible)
+            Assert.Equal("Independence Day", _main.lblHoliday.Text)
+            Assert.Equal(Color.Gold, _main.pnlHoliday.BackColor)
+
+            _main.CheckHoliday(#12/24/2026#)
+            Assert.True(_main.pnlHoliday.Visible)
+            Assert.Equal("Christmas Eve", _main.lblHoliday.Text)
+            Assert.Equal(Color.DarkGreen, _main.pnlHoliday.BackColor)
+            Assert.Equal(Color.White, _main.lblHoliday.ForeColor)
+
+            _main.CheckHoliday(#12/15/2026#)
+            Assert.False(_main.pnlHoliday.Visible)
+        End Using
+    End Sub
+
 End Class
