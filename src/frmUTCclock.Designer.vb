@@ -23,7 +23,9 @@ Partial Class frmUTCclock
         Me.components = New System.ComponentModel.Container()
         Me.tsMain = New System.Windows.Forms.ToolStrip()
         Me.cmsMain = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.btnSetup = New System.Windows.Forms.ToolStripButton()
         Me.mnuShowToolStrip = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuSetup = New System.Windows.Forms.ToolStripMenuItem()
         Me.tmrClock = New System.Windows.Forms.Timer(Me.components)
         Me.pnlClock = New System.Windows.Forms.Panel()
         Me.pnlPrimaryClock_Large = New System.Windows.Forms.Panel()
@@ -50,6 +52,7 @@ Partial Class frmUTCclock
         Me.tmrCountdown = New System.Windows.Forms.Timer(Me.components)
         Me.pnlHoliday = New System.Windows.Forms.Panel()
         Me.lblHoliday = New System.Windows.Forms.Label()
+        Me.tsMain.SuspendLayout()
         Me.cmsMain.SuspendLayout()
         Me.pnlClock.SuspendLayout()
         Me.pnlPrimaryClock_Large.SuspendLayout()
@@ -64,13 +67,20 @@ Partial Class frmUTCclock
         'tsMain
         '
         Me.tsMain.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.tsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSetup})
         Me.tsMain.Location = New System.Drawing.Point(0, 0)
         Me.tsMain.Name = "tsMain"
         Me.tsMain.Size = New System.Drawing.Size(410, 25)
         '
+        'btnSetup
+        '
+        Me.btnSetup.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.btnSetup.Name = "btnSetup"
+        Me.btnSetup.Text = "Setup"
+        '
         'cmsMain
         '
-        Me.cmsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuShowToolStrip})
+        Me.cmsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuShowToolStrip, Me.mnuSetup})
         Me.cmsMain.Name = "cmsMain"
         '
         'mnuShowToolStrip
@@ -80,6 +90,11 @@ Partial Class frmUTCclock
         Me.mnuShowToolStrip.CheckState = System.Windows.Forms.CheckState.Checked
         Me.mnuShowToolStrip.Name = "mnuShowToolStrip"
         Me.mnuShowToolStrip.Text = "Show Toolbar"
+        '
+        'mnuSetup
+        '
+        Me.mnuSetup.Name = "mnuSetup"
+        Me.mnuSetup.Text = "Setup..."
         '
         'tmrClock
         '
@@ -316,6 +331,8 @@ Partial Class frmUTCclock
         Me.MaximizeBox = False
         Me.Name = "frmUTCclock"
         Me.Text = "UTCclock"
+        Me.tsMain.ResumeLayout(False)
+        Me.tsMain.PerformLayout()
         Me.cmsMain.ResumeLayout(False)
         Me.pnlClock.ResumeLayout(False)
         Me.pnlPrimaryClock_Large.ResumeLayout(False)
@@ -334,7 +351,9 @@ Partial Class frmUTCclock
 
     Friend WithEvents tsMain As System.Windows.Forms.ToolStrip
     Friend WithEvents cmsMain As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents btnSetup As System.Windows.Forms.ToolStripButton
     Friend WithEvents mnuShowToolStrip As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSetup As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmrClock As System.Windows.Forms.Timer
     Friend WithEvents pnlClock As System.Windows.Forms.Panel
     Friend WithEvents pnlPrimaryClock_Large As System.Windows.Forms.Panel

@@ -84,6 +84,12 @@ Public Class frmUTCclock
         FormatToolstrip(mnuShowToolStrip.Checked)
     End Sub
 
+    Private Sub OpenSetup(sender As Object, e As EventArgs) Handles btnSetup.Click, mnuSetup.Click
+        Using _setup As New frmSetup
+            _setup.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private Sub tmrClock_Tick(sender As Object, e As EventArgs) Handles tmrClock.Tick
         ShowTime(Date.UtcNow)
         If Now.Date <> HolidayDate Then CheckHoliday(Now.Date)
