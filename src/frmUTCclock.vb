@@ -1,6 +1,6 @@
 ''' <summary>
-''' The main window: the clock panel laid out by FormatDisplay, the toolstrip above it and the
-''' context menu that shows or hides that toolstrip.
+''' The main window: the clock panel laid out by FormatDisplay (the clocks, the countdown timer and
+''' the holiday banner), the toolstrip above it and the context menu that shows or hides it.
 ''' </summary>
 Public Class frmUTCclock
 
