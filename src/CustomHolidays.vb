@@ -40,8 +40,8 @@ Friend Class CustomHolidays
                 Select Case newitem.DateType
                     Case CustomHolidays.DateTypes.Fixed
                         If IsDate(tmp(1)) Then
-                            ' The _year argument is not applied to fixed dates.
-                            newdate = CDate(tmp(1))
+                            ' A fixed date falls on its month and day in _year, whatever year it is written with.
+                            newdate = DateSerial(_year, CDate(tmp(1)).Month, CDate(tmp(1)).Day)
                         Else
                             Continue For ' Skip this line
                         End If

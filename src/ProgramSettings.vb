@@ -39,9 +39,9 @@ Public Class ProgramSettings
             End If
 
         Catch ex As Exception
-            ' Errors are shown to the user rather than rethrown, so the caller receives an
-            ' instance whether or not loading succeeded.
+            ' Errors are shown to the user rather than rethrown, and then the program ends.
             MsgBox("Error loading settings.  Program will terminate." & vbNewLine & vbNewLine & ex.ToString, MsgBoxStyle.Critical, "FATAL STARTUP ERROR!")
+            End
         End Try
 
 
@@ -150,9 +150,7 @@ Public Class ProgramSettings
 
     Friend Property FederalHolidayTextColor() As System.Drawing.Color
         Get
-            ' Color.FromName does not fail on an unknown name. It returns a color that carries
-            ' that name and has all ARGB components zero.
-            Return System.Drawing.Color.FromName(Me.SetupDataParameter("FederalHolidayTextColor", System.Drawing.Color.Black.Name))
+            Return ColorFromSetting(Me.SetupDataParameter("FederalHolidayTextColor", System.Drawing.Color.Black.Name))
         End Get
         Set(value As System.Drawing.Color)
             Me.SetupDataParameter("FederalHolidayTextColor", Nothing) = value.Name
@@ -231,7 +229,7 @@ Public Class ProgramSettings
 
     Friend Property FederalHolidayBackColor() As System.Drawing.Color
         Get
-            Return System.Drawing.Color.FromName(Me.SetupDataParameter("FederalHolidayBackColor", System.Drawing.Color.White.Name))
+            Return ColorFromSetting(Me.SetupDataParameter("FederalHolidayBackColor", System.Drawing.Color.White.Name))
         End Get
         Set(value As System.Drawing.Color)
             Me.SetupDataParameter("FederalHolidayBackColor", Nothing) = value.Name
@@ -269,7 +267,7 @@ Public Class ProgramSettings
 
     Friend Property LocalBackColor() As System.Drawing.Color
         Get
-            Return System.Drawing.Color.FromName(Me.SetupDataParameter("LocalBackColor", System.Drawing.Color.White.Name))
+            Return ColorFromSetting(Me.SetupDataParameter("LocalBackColor", System.Drawing.Color.White.Name))
         End Get
         Set(value As System.Drawing.Color)
             Me.SetupDataParameter("LocalBackColor", Nothing) = value.Name
@@ -293,7 +291,7 @@ Public Class ProgramSettings
 
     Friend Property LocalTextColor() As System.Drawing.Color
         Get
-            Return System.Drawing.Color.FromName(Me.SetupDataParameter("LocalTextColor", System.Drawing.Color.Black.Name))
+            Return ColorFromSetting(Me.SetupDataParameter("LocalTextColor", System.Drawing.Color.Black.Name))
         End Get
         Set(value As System.Drawing.Color)
             Me.SetupDataParameter("LocalTextColor", Nothing) = value.Name
@@ -366,7 +364,7 @@ Public Class ProgramSettings
 
     Friend Property UTCBackColor() As System.Drawing.Color
         Get
-            Return System.Drawing.Color.FromName(Me.SetupDataParameter("UTCBackColor", System.Drawing.Color.White.Name))
+            Return ColorFromSetting(Me.SetupDataParameter("UTCBackColor", System.Drawing.Color.White.Name))
         End Get
         Set(value As System.Drawing.Color)
             Me.SetupDataParameter("UTCBackColor", Nothing) = value.Name
@@ -390,13 +388,27 @@ Public Class ProgramSettings
 
     Friend Property UTCTextColor() As System.Drawing.Color
         Get
-            Return System.Drawing.Color.FromName(Me.SetupDataParameter("UTCTextColor", System.Drawing.Color.Black.Name))
+            Return ColorFromSetting(Me.SetupDataParameter("UTCTextColor", System.Drawing.Color.Black.Name))
         End Get
         Set(value As System.Drawing.Color)
             Me.SetupDataParameter("UTCTextColor", Nothing) = value.Name
             Me.OnSettingsChanged()
         End Set
     End Property
+
+    ''' <summary>
+    ''' Reads back a colour stored as its Name: a known colour's name, or the ARGB hex text (such as
+    ''' ff336699) that Name gives any other colour. Other text gives what Color.FromName gives, a
+    ''' colour with that name and all ARGB components zero.
+    ''' </summary>
+    Private Shared Function ColorFromSetting(ByVal _value As String) As System.Drawing.Color
+        Dim _color As System.Drawing.Color = System.Drawing.Color.FromName(_value)
+        Dim _argb As Integer
+        If Not _color.IsKnownColor AndAlso Integer.TryParse(_value, Globalization.NumberStyles.AllowHexSpecifier, culture, _argb) Then
+            Return System.Drawing.Color.FromArgb(_argb)
+        End If
+        Return _color
+    End Function
 
 #End Region
 

@@ -17,7 +17,7 @@ Public Class frmSetup
 
     Private Sub frmSetup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         EditSettings = New ProgramSettings(SettingsFile)
-        ' The settings keep Color.Name and read it back with Color.FromName.
+        ' The settings keep Color.Name: a known colour's name, or ARGB hex text for any other.
         For Each _combo As ComboBox In {cboUTCBackColor, cboUTCTextColor, cboLocalBackColor, cboLocalTextColor, cboFederalHolidayBackColor, cboFederalHolidayTextColor}
             _combo.Items.AddRange([Enum].GetNames(GetType(KnownColor)))
         Next

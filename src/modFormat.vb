@@ -131,6 +131,7 @@ Module modFormat
                 DY = TargetPanel.Controls.Item("pnlPrimaryClock_Small").Bottom + 2
                 FormatTimer(TargetPanel, DX, DY, PrimaryWidth)
             End If
+            LastBottom = Math.Max(LastBottom, TargetPanel.Controls.Item("pnltimer").Bottom)
         Else
             TargetPanel.Controls.Item("pnltimer").Visible = False
         End If
@@ -296,6 +297,8 @@ Module modFormat
         ' The label is centred across the banner and sits 1 pixel from its top. For example,
         ' banner 402 and label 300 give a left edge of 51.
         _label.Location = New Point((_panel.Width - _label.Width) / 2, 1)
+        g.Dispose()
+        myfont.Dispose()
     End Sub
 
     ''' <summary>

@@ -18,6 +18,13 @@ Public Class MainWindowTests
             Assert.False(_main.tsMain.Visible)
             Assert.Equal(0, _main.pnlClock.Top)
             Assert.Equal(_main.pnlClock.Height, _main.ClientSize.Height)
+
+            ' A lone small clock with the timer beside it: the panel holds the whole timer.
+            _main.Settings.ClockArrangement = Arrangement.Horizontal
+            _main.Settings.LargePrimaryClock = False
+            _main.Settings.DisplaySecondaryClock = False
+            _main.Settings.TimerEnabled = True
+            Assert.True(_main.pnlClock.ClientSize.Height > _main.pnlTimer.Bottom)
         End Using
     End Sub
 

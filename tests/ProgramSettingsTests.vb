@@ -14,12 +14,15 @@ Public Class ProgramSettingsTests
         _settings.ClockArrangement = Arrangement.Horizontal
         _settings.TimerLength = New TimeSpan(1, 2, 3, 4)
         _settings.FederalHolidayBackColor = Color.Gold
+        _settings.UTCBackColor = Color.FromArgb(255, 51, 102, 153)
         Assert.True(_settings.Save(_file))
 
         Dim _loaded As New ProgramSettings(_file)
         Assert.Equal(Arrangement.Horizontal, _loaded.ClockArrangement)
         Assert.Equal(New TimeSpan(1, 2, 3, 4), _loaded.TimerLength)
         Assert.Equal(Color.Gold, _loaded.FederalHolidayBackColor)
+        ' A colour with no name comes back as the same colour.
+        Assert.Equal(Color.FromArgb(255, 51, 102, 153).ToArgb(), _loaded.UTCBackColor.ToArgb())
     End Sub
 
     <Fact>
