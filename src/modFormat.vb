@@ -148,7 +148,6 @@ Module modFormat
             Else
                 TargetPanel.Controls.Item("pnlHoliday").Width = PrimaryWidth
             End If
-            Dim L As New Point(0, 0)
             If IsSetup Then
                 FormatHoliday(TargetPanel.Controls.Item("pnlHoliday"), TargetPanel.Controls.Item("pnlHoliday").Controls.Item("lblHoliday"), "###### ###### ##### ### ###")
             Else
@@ -227,7 +226,6 @@ Module modFormat
             TargetPanel.Controls.Item("pnlHoliday").Location = New Point(X, LastBottom + 2)
             ' The width must be set before FormatHoliday, because wrapping measures against it.
             TargetPanel.Controls.Item("pnlHoliday").Width = largeWidth
-            Dim L As New Point(0, 0)
             If IsSetup Then
                 FormatHoliday(TargetPanel.Controls.Item("pnlHoliday"), TargetPanel.Controls.Item("pnlHoliday").Controls.Item("lblHoliday"), "###### ###### ##### ### ###")
             Else
@@ -262,8 +260,8 @@ Module modFormat
         If S.Width > _panel.Width Then
             'if more, add back words until under them until the width is exceeded or adding back the ends meet
             Dim A() As String = Split(_name, " ")
-            Dim S1() As String = System.Array.CreateInstance(GetType(String), A.Length)
-            Dim S2() As String = System.Array.CreateInstance(GetType(String), A.Length)
+            Dim S1() As String
+            Dim S2() As String
             Dim L As Integer = A.Length
             If A.Length > 0 Then
                 ' Tries split points from the last word backwards, so the first line gets the most
