@@ -214,7 +214,7 @@ Public Class ProgramSettings
             Dim _holiday As String = ""
             ' The name is worked out from today's date on every read and is never stored in the
             ' table.
-            Dim _result As Boolean = IsFederalHoliday(Now.Date, _holiday)
+            IsFederalHoliday(Now.Date, _holiday)
 
             Return _holiday
         End Get
